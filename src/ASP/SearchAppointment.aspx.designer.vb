@@ -8,6 +8,7 @@ Imports System.Web.UI.WebControls
 Namespace ASP
 Public Class searchappointment_aspx
     Inherits Global.SearchAppointment
+    Implements System.Web.SessionState.IRequiresSessionState
 
     Private Shared __initialized As Boolean
 
@@ -1099,7 +1100,7 @@ Public Class searchappointment_aspx
         Me.AppHistoryDiv = ctrl
         ctrl.TemplateControl = Me
         ctrl.ID = "AppHistoryDiv"
-        CType(ctrl, IAttributeAccessor).SetAttribute("style", "margin-top:1%;   width: 100%; height: 238px; padding: 5px;height: calc(100vh - 205px);box-sizing:border-box;")
+        CType(ctrl, IAttributeAccessor).SetAttribute("style", "margin-top:1%;   width: 100%; padding: 5px;height: calc(100vh - 205px);box-sizing:border-box;")
         ctrl.Visible = False
         Dim statusDiv As HtmlGenericControl
         Dim historyGrid As GridView
