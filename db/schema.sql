@@ -14,7 +14,7 @@ CREATE TABLE IF NOT EXISTS patient (
     PtMobile      VARCHAR(25),
     PtEmail       VARCHAR(70),
     PtNationality VARCHAR(20),
-    PtType        VARCHAR(2),            -- 'VI' a VIP, 'VV' a VVIP
+    PtType        VARCHAR(2) NOT NULL DEFAULT '', -- 'VI' a VIP, 'VV' a VVIP, '' neither
     PtAddress1    VARCHAR(100),
     PtAddress2    VARCHAR(100),
     PtAddress3    VARCHAR(100),
