@@ -28,7 +28,7 @@ Namespace Cylaza.Mediware.CAS.Core
         ''' anywhere in the field, "StartsWith" at its start; any other operator stands as written.
         ''' Every value goes to the command as a parameter, a Date value as a date.
         ''' </summary>
-        Public Function ToWhereClause(command As IDbCommand) As String
+        Friend Function ToWhereClause(command As IDbCommand) As String
             If _conditions.Count = 0 Then Return ""
             Dim where As New System.Text.StringBuilder(" WHERE ")
             For index As Integer = 0 To _conditions.Count - 1

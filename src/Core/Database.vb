@@ -4,7 +4,7 @@ Namespace Cylaza.Mediware.CAS.Core
     ''' The CAS database: MariaDB at the "CAS" connection string, run in ORACLE sql_mode, the
     ''' dialect the application's SQL is written in (rownum).
     ''' </summary>
-    Public NotInheritable Class Database
+    Friend NotInheritable Class Database
 
         Private Sub New()
         End Sub
