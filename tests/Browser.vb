@@ -48,14 +48,18 @@ Public Class Browser
 
     ''' <summary>Clicks the select image of the grid row that shows the text.</summary>
     Public Sub SelectRow(grid As String, rowText As String)
-        Dim row As String = Html.Split({"<tr"}, StringSplitOptions.None).Single(Function(r) r.Contains(grid & "$") AndAlso r.Contains(rowText))
+        Dim row As String = Rows().Single(Function(r) r.Contains(grid & "$") AndAlso r.Contains(rowText))
         Dim button As String = Text.RegularExpressions.Regex.Match(row, "name=""([^""]*imgEdit)""").Groups(1).Value
         PostBack("", button & ".x", "5", button & ".y", "5")
     End Sub
 
     ''' <summary>The HTML of the grid row that shows the text.</summary>
     Public Function Row(rowText As String) As String
-        Return Html.Split({"<tr"}, StringSplitOptions.None).Single(Function(r) r.Contains(rowText))
+        Return Rows().Single(Function(r) r.Contains(rowText))
+    End Function
+
+    Private Function Rows() As String()
+        Return Html.Split({"<tr"}, StringSplitOptions.None)
     End Function
 
     Private Sub Take(response As Net.Http.HttpResponseMessage)

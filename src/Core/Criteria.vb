@@ -32,21 +32,19 @@ Namespace Cylaza.Mediware.CAS.Core
             If _conditions.Count = 0 Then Return ""
             Dim where As New System.Text.StringBuilder(" WHERE ")
             For index As Integer = 0 To _conditions.Count - 1
-                Dim field As String = _conditions(index)(0)
+                Dim sqlOperator As String = _conditions(index)(1)
                 Dim value As Object = _conditions(index)(2)
                 Dim parameter As IDbDataParameter = command.CreateParameter()
                 parameter.ParameterName = "@c" & index
-                If index > 0 Then where.Append(" " & _conditions(index)(3) & " ")
-                Select Case _conditions(index)(1)
+                Select Case sqlOperator
                     Case "LIKE"
-                        where.Append(field & " LIKE " & parameter.ParameterName)
                         value = "%" & value & "%"
                     Case "StartsWith"
-                        where.Append(field & " LIKE " & parameter.ParameterName)
+                        sqlOperator = "LIKE"
                         value = value & "%"
-                    Case Else
-                        where.Append(field & " " & _conditions(index)(1) & " " & parameter.ParameterName)
                 End Select
+                If index > 0 Then where.Append(" " & _conditions(index)(3) & " ")
+                where.Append(_conditions(index)(0) & " " & sqlOperator & " " & parameter.ParameterName)
                 If TypeOf value Is Date Then parameter.DbType = DbType.Date
                 parameter.Value = value
                 command.Parameters.Add(parameter)
