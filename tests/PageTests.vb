@@ -127,6 +127,7 @@ Public Class PageTests
                        "ApBk_PtAddress", "5 Lake Rd", "ApBk_Remarks", If(offset < 0, "ZTPAST", "ZTNEXT"))
         Next
         AddBooking("ZT1", Today.AddDays(1), "ZTD1", "ZTEST JOHN", "ApBk_PtNo", "ZT00000045", "ApBk_PtMobile", "+9100045")
+        AddBooking("ZT1", Today.AddDays(1), "ZTD1", "ZTEST ARUN", "ApBk_Remarks", "ZTNOMOBILE")
         Dim page = Browser.SignedIn("ZT1")
         page.PostBack("btnSearch", "chkSearchUnRegistered", "on", "txtSearchFullName", "ZTEST")
         page.SelectRow("grdAppointments", "ZTEST ANIL")
@@ -140,6 +141,11 @@ Public Class PageTests
         page.PostBack("btnSearch", "chkSearchUnRegistered", "on", "txtSearchFullName", "ZTEST")
         page.SelectRow("grdAppointments", "ZTEST JOHN")
         Assert.Contains(">Patient ID: ZT00000045  Patient Name:ZTEST JOHN<", page.Html)
+
+        page.PostBack("btnSearch", "chkSearchUnRegistered", "on", "txtSearchFullName", "ZTEST")
+        page.SelectRow("grdAppointments", "ZTEST ARUN")
+        Assert.Contains(">Patient Name:ZTEST ARUN<", page.Html)
+        Assert.Contains("ZTNOMOBILE", page.Html)
     End Sub
 
     <Fact>
