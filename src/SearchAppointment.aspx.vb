@@ -328,6 +328,8 @@ Partial Class SearchAppointment
 
             End If
         Catch ex As Exception
+            genFn.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod.Name + " , Exception: " + ex.Message + " Exception Path : " + System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+            ShowMessage("Failed to Search Patient Details.", True)
             PatientDt.Dispose()
         End Try
     End Sub
@@ -466,6 +468,8 @@ Partial Class SearchAppointment
             End If
 
         Catch ex As Exception
+            genFn.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod.Name + " , Exception: " + ex.Message + " Exception Path : " + System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+            ShowMessage("Failed to Search Appointment Details.", True)
             PatientDt.Dispose()
         End Try
     End Sub
@@ -495,6 +499,8 @@ Partial Class SearchAppointment
             ' Cell 1 holds the patient number, cell 2 the name label and cell 3 the mobile.
             AppBkPtName = TryCast(grdAppointments.Rows(RowIndex).Cells(2).FindControl("lblPatientName"), Label).Text
             AppBkMobile = grdAppointments.Rows(RowIndex).Cells(3).Text.ToString()
+            ' A bound cell with no value renders as "&nbsp;", which is no mobile.
+            If AppBkMobile = "&nbsp;" Then AppBkMobile = ""
             AppBkPtNo = grdAppointments.Rows(RowIndex).Cells(1).Text.ToString()
 
 
