@@ -64,7 +64,7 @@ http {
 CONF
     nginx -c "$RUN/nginx.conf" -e "$RUN/nginx-error.log" >"$RUN/nginx.log" 2>&1 &
     for _ in $(seq 120); do
-        curl -s -o /dev/null "$SITE_URL/ErrorForm.aspx" && return 0
+        curl -sf -o /dev/null "$SITE_URL/ErrorForm.aspx" && return 0
         sleep 1
     done
     echo "the site did not answer at $SITE_URL" >&2
