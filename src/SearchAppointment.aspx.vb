@@ -225,7 +225,7 @@ Partial Class SearchAppointment
     ''' Every filled field adds one condition and all are combined with AND.
     ''' </summary>
     Private Sub SearchPatient()
-        Dim _threshold As DateTime
+        Dim dateOfBirth As DateTime
         Dim patientLogic As New PatientBLL
         Dim searchCriteria As New Criteria
         Dim PatientDt As New DataTable
@@ -252,8 +252,8 @@ Partial Class SearchAppointment
             If txtSearchDOB.Value.Trim.Length > 0 Then
                 ' A date of birth that does not parse as dd/MM/yyyy only shows a message; the
                 ' search still runs without a birth-date condition.
-                If genFn.ConvertToDate(txtSearchDOB.Value, _threshold, "dd/MM/yyyy") = True Then
-                    searchCriteria.Add("PtDOB", "=", _threshold, "AND")
+                If genFn.ConvertToDate(txtSearchDOB.Value, dateOfBirth, "dd/MM/yyyy") = True Then
+                    searchCriteria.Add("PtDOB", "=", dateOfBirth, "AND")
                 Else
                     ShowMessage("Invalid date format", True)
                 End If
