@@ -306,10 +306,10 @@ Partial Class SearchAppointment
                 ShowMessage("No patient found in given criteria", True)
             ElseIf PatientDt.Rows.Count = 1 Then
 
-                Dim e As New System.Web.UI.WebControls.CommandEventArgs("SelectItem", PatientDt.Rows(0).Item("PtNo"))
+                Dim commandArgs As New System.Web.UI.WebControls.CommandEventArgs("SelectItem", PatientDt.Rows(0).Item("PtNo"))
 
-                Dim ex As New System.Web.UI.WebControls.GridViewCommandEventArgs(grdPatients.Rows(0), grdPatients, e)
-                grdPatients_RowCommand(grdPatients, ex)
+                Dim rowCommandArgs As New System.Web.UI.WebControls.GridViewCommandEventArgs(grdPatients.Rows(0), grdPatients, commandArgs)
+                grdPatients_RowCommand(grdPatients, rowCommandArgs)
 
                 AppContentDiv.Visible = True
                 AppContentDiv.Style.Item("Display") = "block"
@@ -444,11 +444,11 @@ Partial Class SearchAppointment
 
                 ' The edit image button is passed as the command source because the row handler
                 ' finds its row through that button's naming container.
-                Dim e As New System.Web.UI.WebControls.CommandEventArgs("SelectItems", "")
+                Dim commandArgs As New System.Web.UI.WebControls.CommandEventArgs("SelectItems", "")
 
-                Dim ibutt As ImageButton = CType(grdAppointments.Rows(0).FindControl("imgEdit"), ImageButton)
-                Dim ex As New System.Web.UI.WebControls.GridViewCommandEventArgs(grdAppointments.Rows(0), ibutt, e)
-                grdAppointments_RowCommand(grdAppointments, ex)
+                Dim editButton As ImageButton = CType(grdAppointments.Rows(0).FindControl("imgEdit"), ImageButton)
+                Dim rowCommandArgs As New System.Web.UI.WebControls.GridViewCommandEventArgs(grdAppointments.Rows(0), editButton, commandArgs)
+                grdAppointments_RowCommand(grdAppointments, rowCommandArgs)
 
                 AppContentDiv.Visible = True
                 AppContentDiv.Style.Item("Display") = "block"
