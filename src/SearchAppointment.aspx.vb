@@ -68,17 +68,13 @@ Partial Class SearchAppointment
             grdPatients.DataSource = Nothing
             grdPatients.DataBind()
 
-            Dim iCriteriaCount As String = ""
-            Dim CriteriaCountName As String = ""
-            iCriteriaCount = ""
-            CriteriaCountName = ""
-            iCriteriaCount = txtSearchMobile.Value.Trim.Length
-            CriteriaCountName = txtSearchFullName.Value.Trim.Length
+            Dim mobileLength As Integer = txtSearchMobile.Value.Trim.Length
+            Dim nameLength As Integer = txtSearchFullName.Value.Trim.Length
 
 
             ' Unregistered bookings are searched only by mobile or name; the other search fields
             ' are ignored in this mode.
-            If iCriteriaCount > 0 Or CriteriaCountName > 0 Then
+            If mobileLength > 0 Or nameLength > 0 Then
                 searchPatientAppointment()
             Else
                 AppContentDiv.Visible = False
