@@ -229,10 +229,9 @@ Partial Class SearchAppointment
         Try
             searchCriteria.Clear()
             If txtSearchPatientID.Value.Trim.Length > 0 Then
-                Dim PatientBLL_ As New PatientBLL
                 ' The typed ID is normalised, written back to the field and pushed to the browser
                 ' so the box shows the form actually searched.
-                txtSearchPatientID.Value = PatientBLL_.PatientNumberConvert(txtSearchPatientID.Value.Trim)
+                txtSearchPatientID.Value = patientLogic.PatientNumberConvert(txtSearchPatientID.Value.Trim)
                 RunScript("$('#txtSearchPatientID').val('" & System.Web.HttpUtility.JavaScriptStringEncode(txtSearchPatientID.Value) & "')")
                 searchCriteria.Add("PtNo", "=", txtSearchPatientID.Value.Trim, "AND")
             End If
@@ -514,8 +513,7 @@ Partial Class SearchAppointment
             End If
 
 
-            Dim AppointmentBookBll As New AppointmentBLL
-            AppointmentBooking = AppointmentBookBll.retrivePatientAppointment(searchCriteria, "")
+            AppointmentBooking = appointmentLogic.retrivePatientAppointment(searchCriteria, "")
 
 
 
@@ -549,8 +547,7 @@ Partial Class SearchAppointment
             If AppBkMobile.Trim.Length > 0 Or AppBkPtName.Trim.Length > 0 Then
                 genFn.ConvertToDate(genFn.GetDateString(Date.Now, "dd/MM/yyyy"), threshold, "dd/MM/yyyy")
                 Dim appointmentDT As DataTable
-                Dim appointmentBookBll1 As New AppointmentBLL
-                appointmentDT = appointmentBookBll1.GetUnRegisteredAppointments(AppBkMobile, AppBkPtName, threshold, 500, False, hidDoCode.Value)
+                appointmentDT = appointmentLogic.GetUnRegisteredAppointments(AppBkMobile, AppBkPtName, threshold, 500, False, hidDoCode.Value)
                 AppHistoryGrid.DataSource = appointmentDT
                 AppHistoryGrid.DataBind()
                 If appointmentDT.Rows.Count > 0 Then
