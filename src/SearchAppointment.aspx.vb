@@ -493,10 +493,10 @@ Partial Class SearchAppointment
 
             ' Cell 1 holds the patient number, cell 2 the name label and cell 3 the mobile.
             AppBkPtName = TryCast(grdAppointments.Rows(RowIndex).Cells(2).FindControl("lblPatientName"), Label).Text
-            AppBkMobile = grdAppointments.Rows(RowIndex).Cells(3).Text.ToString()
+            AppBkMobile = grdAppointments.Rows(RowIndex).Cells(3).Text
             ' A bound cell with no value renders as "&nbsp;", which is no mobile.
             If AppBkMobile = "&nbsp;" Then AppBkMobile = ""
-            AppBkPtNo = grdAppointments.Rows(RowIndex).Cells(1).Text.ToString()
+            AppBkPtNo = grdAppointments.Rows(RowIndex).Cells(1).Text
 
 
             If AppBkPtName.Trim.Length > 0 Then
